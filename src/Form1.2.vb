@@ -114,6 +114,10 @@ Partial Public Class Form1
       Boost_Clear_RAM_Pro_Label.Height = 20
     End If
 
+    ' The badge and the note go beside the check boxes they belong to, which were moved above.
+    Boost_Lower_Priority_Pro_Label.Top = Boost_Lower_Background_Priority_CheckBox.Top + 2
+    Boost_Clear_RAM_Pro_Label.SetBounds(150, Boost_Clear_RAM_CheckBox.Top + 2, Boost_Options_Panel.ClientSize.Width - 170, 20)
+
   End Sub
 
   Private Sub SetupBoostGauge()
@@ -439,6 +443,9 @@ Partial Public Class Form1
     TargetLabel.ForeColor = TextColour
     TargetLabel.AutoSize = False
     TargetLabel.Height = 24
+    ' The label spans its parent, leaving the same margin on the right as on the left, so a longer
+    ' text than the designer's is not cut off. Like SetupCardValue, it needs the parent set.
+    TargetLabel.Width = TargetLabel.Parent.ClientSize.Width - TargetLabel.Left * 2
     TargetLabel.TextAlign = ContentAlignment.MiddleLeft
 
   End Sub
@@ -458,6 +465,25 @@ Partial Public Class Form1
     PanelControl.BackColor = Color.FromArgb(14, 24, 40)
     PanelControl.BorderStyle = BorderStyle.None
     RoundControl(PanelControl, 14)
+
+  End Sub
+
+  ''' <summary>
+  ''' Clips the control to a rectangle whose corners are quarter circles of the given radius. Like
+  ''' RemoveTabControlBorder's, the region does not follow later resizes.
+  ''' </summary>
+  Private Sub RoundControl(ByVal TargetControl As Control, ByVal Radius As Integer)
+
+    Dim Diameter As Integer = Radius * 2
+
+    Using RoundedPath As New GraphicsPath()
+      RoundedPath.AddArc(0, 0, Diameter, Diameter, 180.0F, 90.0F)
+      RoundedPath.AddArc(TargetControl.Width - Diameter, 0, Diameter, Diameter, 270.0F, 90.0F)
+      RoundedPath.AddArc(TargetControl.Width - Diameter, TargetControl.Height - Diameter, Diameter, Diameter, 0.0F, 90.0F)
+      RoundedPath.AddArc(0, TargetControl.Height - Diameter, Diameter, Diameter, 90.0F, 90.0F)
+      RoundedPath.CloseFigure()
+      TargetControl.Region = New Region(RoundedPath)
+    End Using
 
   End Sub
 
@@ -564,6 +590,93 @@ Partial Public Class Form1
     TargetCheckBox.Cursor = Cursors.Hand
     ' Without this the flat check box ignores its BackColor.
     TargetCheckBox.UseVisualStyleBackColor = False
+
+  End Sub
+
+  Private Sub SetupGamesList()
+
+    My_Games_ListView.View = View.Details
+    My_Games_ListView.FullRowSelect = True
+    My_Games_ListView.MultiSelect = False
+    My_Games_ListView.SmallImageList = My_Games_ImageList
+    My_Games_ListView.BackColor = Color.FromArgb(14, 24, 40)
+    My_Games_ListView.ForeColor = Color.FromArgb(225, 232, 242)
+    My_Games_ListView.BorderStyle = BorderStyle.None
+    My_Games_ListView.Font = New Font("Segoe UI", 9.5!, FontStyle.Regular)
+
+    ' The path column takes the rest of the width.
+    My_Games_ListView.Columns.Clear()
+    My_Games_ListView.Columns.Add("Game", 240)
+    My_Games_ListView.Columns.Add("Location", My_Games_ListView.ClientSize.Width - 244)
+
+    My_Games_Auto_Boost_CheckBox.Width = 380
+    My_Games_Restore_CheckBox.Width = 380
+
+  End Sub
+
+  ''' <summary>
+  ''' The panel covers the list while it is empty. RefreshGamesList shows and hides it.
+  ''' </summary>
+  Private Sub SetupGamesEmptyState()
+
+    My_Games_Empty_Panel = New Panel()
+    My_Games_Empty_Panel.Parent = My_Games_TabPage
+    My_Games_Empty_Panel.Bounds = My_Games_ListView.Bounds
+    My_Games_Empty_Panel.BackColor = My_Games_ListView.BackColor
+
+    My_Games_Empty_Title_Label = New Label()
+    My_Games_Empty_Title_Label.Parent = My_Games_Empty_Panel
+    StylePanelHeading(My_Games_Empty_Title_Label)
+    My_Games_Empty_Title_Label.Text = "No games added yet"
+    My_Games_Empty_Title_Label.TextAlign = ContentAlignment.MiddleCenter
+    My_Games_Empty_Title_Label.SetBounds(0, 110, My_Games_Empty_Panel.Width, 26)
+
+    My_Games_Empty_Description_Label = New Label()
+    My_Games_Empty_Description_Label.Parent = My_Games_Empty_Panel
+    SetupInformationLabel(My_Games_Empty_Description_Label, 9.0!, FontStyle.Regular, Color.FromArgb(175, 188, 205))
+    My_Games_Empty_Description_Label.Text = "Add a game's .exe file and Game Boost can start by itself when the game does."
+    My_Games_Empty_Description_Label.TextAlign = ContentAlignment.MiddleCenter
+    My_Games_Empty_Description_Label.SetBounds(0, 142, My_Games_Empty_Panel.Width, 24)
+
+    My_Games_Empty_Add_Button = New Button()
+    My_Games_Empty_Add_Button.Parent = My_Games_Empty_Panel
+    StyleMainButton(My_Games_Empty_Add_Button)
+    My_Games_Empty_Add_Button.Text = Add_Game_Button.Text
+    My_Games_Empty_Add_Button.SetBounds((My_Games_Empty_Panel.Width - 160) \ 2, 186, 160, 40)
+    AddHandler My_Games_Empty_Add_Button.Click, AddressOf Add_Game_Button_Click
+
+    My_Games_Empty_Panel.BringToFront()
+
+  End Sub
+
+  Private Sub SetupSettingsPage()
+
+    For Each Heading As Label In {Settings_General_Title_Label, Activation_Title_Label, About_Title_Label}
+      StylePanelHeading(Heading)
+      Heading.Width = Heading.Parent.ClientSize.Width - 40
+    Next
+
+    For Each TextLabel As Label In {Activation_Description_Label, Activation_Email_Label, Activation_Product_Key_Label, Version_Label}
+      SetupInformationLabel(TextLabel, 9.0!, FontStyle.Regular, Color.FromArgb(175, 188, 205))
+    Next
+
+    SetupInformationLabel(Activation_Result_Label, 9.0!, FontStyle.Bold, Color.FromArgb(70, 170, 255))
+    SetupInformationLabel(New_Update_Label, 9.0!, FontStyle.Bold, Color.White)
+    New_Update_Label.Cursor = Cursors.Hand
+
+    ' These two end where their text boxes begin.
+    Activation_Email_Label.Width = Activation_Email_TextBox.Left - Activation_Email_Label.Left
+    Activation_Product_Key_Label.Width = Activation_Product_Key_TextBox.Left - Activation_Product_Key_Label.Left
+
+    For Each InputBox As TextBox In {Activation_Email_TextBox, Activation_Product_Key_TextBox}
+      InputBox.BackColor = Color.FromArgb(20, 31, 49)
+      InputBox.ForeColor = Color.White
+      InputBox.BorderStyle = BorderStyle.FixedSingle
+    Next
+
+    For Each SettingCheckBox As CheckBox In {Settings_Start_With_Windows_CheckBox, Settings_Start_Minimised_CheckBox, Settings_Minimise_To_Tray_CheckBox, Settings_Show_Notifications_CheckBox}
+      SettingCheckBox.Width = General_Settings_Panel.ClientSize.Width - SettingCheckBox.Left * 2
+    Next
 
   End Sub
 

@@ -122,6 +122,105 @@ Partial Public Class Form1
         End If
     End Sub
 
+    Private Sub SetupSystemMonitorChart()
+        ' The designer's Series1 goes: AddMonitorPoint looks the two series up by their names.
+        System_Monitor_Chart.Series.Clear()
+        System_Monitor_Chart.BackColor = Color.FromArgb(7, 13, 24)
+
+        ' Both series are percentages, so the scale stays at 0 to 100 whatever the readings.
+        Dim MonitorArea As ChartArea = System_Monitor_Chart.ChartAreas(0)
+        MonitorArea.BackColor = Color.FromArgb(14, 24, 40)
+        MonitorArea.AxisY.Minimum = 0
+        MonitorArea.AxisY.Maximum = 100
+        MonitorArea.AxisY.LabelStyle.ForeColor = Color.FromArgb(135, 155, 180)
+        MonitorArea.AxisX.LabelStyle.Enabled = False
+        MonitorArea.AxisX.LineColor = Color.FromArgb(45, 61, 82)
+        MonitorArea.AxisY.LineColor = Color.FromArgb(45, 61, 82)
+        MonitorArea.AxisX.MajorGrid.LineColor = Color.FromArgb(25, 43, 67)
+        MonitorArea.AxisY.MajorGrid.LineColor = Color.FromArgb(25, 43, 67)
+
+        System_Monitor_Chart.Legends(0).BackColor = Color.Transparent
+        System_Monitor_Chart.Legends(0).ForeColor = Color.FromArgb(225, 232, 242)
+
+        ' The same colours as the CPU and RAM usage bars.
+        System_Monitor_Chart.Series.Add(New Series("CPU") With {.ChartType = SeriesChartType.Line, .BorderWidth = 2, .Color = Color.FromArgb(0, 130, 255)})
+        System_Monitor_Chart.Series.Add(New Series("RAM") With {.ChartType = SeriesChartType.Line, .BorderWidth = 2, .Color = Color.FromArgb(155, 70, 255)})
+    End Sub
+
+    Private Sub RefreshGamesList()
+        My_Games_ListView.Items.Clear()
+        My_Games_ImageList.Images.Clear()
+
+        For Each Game As SavedGame In AppSettings.Games
+            Dim GameItem As New ListViewItem(Game.DisplayName)
+            GameItem.SubItems.Add(Game.ExePath)
+            GameItem.Tag = Game
+
+            Try
+                My_Games_ImageList.Images.Add(System.Drawing.Icon.ExtractAssociatedIcon(Game.ExePath))
+                GameItem.ImageIndex = My_Games_ImageList.Images.Count - 1
+            Catch
+                ' A game whose file has gone is listed without an icon.
+            End Try
+
+            My_Games_ListView.Items.Add(GameItem)
+        Next
+
+        My_Games_Info_Label.Text = AppSettings.Games.Count.ToString() & " game(s) added"
+        My_Games_Empty_Panel.Visible = AppSettings.Games.Count = 0
+        UpdateAutoBoostSummary()
+    End Sub
+
+    Private Sub Add_Game_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Add_Game_Button.Click
+        Add_Game_OpenFileDialog.Title = "Select a game"
+        Add_Game_OpenFileDialog.Filter = "Games (*.exe)|*.exe"
+        Add_Game_OpenFileDialog.FileName = ""
+
+        If Add_Game_OpenFileDialog.ShowDialog(Me) <> DialogResult.OK Then Exit Sub
+
+        Dim ChosenPath As String = Add_Game_OpenFileDialog.FileName
+
+        ' A game already in the list is not added twice.
+        If Not AppSettings.Games.Exists(Function(Game) Game.ExePath.Equals(ChosenPath, StringComparison.OrdinalIgnoreCase)) Then
+            AppSettings.Games.Add(New SavedGame With {.ExePath = ChosenPath})
+            SaveSettingsFromControls()
+        End If
+
+        RefreshGamesList()
+    End Sub
+
+    Private Sub Remove_Game_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Remove_Game_Button.Click
+        Dim SelectedGame As SavedGame = GetSelectedGame()
+        If SelectedGame Is Nothing Then Exit Sub
+
+        AppSettings.Games.Remove(SelectedGame)
+        SaveSettingsFromControls()
+        RefreshGamesList()
+    End Sub
+
+    Private Sub Open_Game_Location_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Open_Game_Location_Button.Click
+        Dim SelectedGame As SavedGame = GetSelectedGame()
+        If SelectedGame Is Nothing Then Exit Sub
+
+        ' The shell opens the game's folder with its file selected.
+        Process.Start("explorer.exe", "/select,""" & SelectedGame.ExePath & """")
+    End Sub
+
+    ''' <summary>
+    ''' With nothing selected the user is asked to select a game first, and Nothing comes back.
+    ''' </summary>
+    Private Function GetSelectedGame() As SavedGame
+        If My_Games_ListView.SelectedItems.Count = 0 Then
+            MessageBox.Show("Please select a game first.",
+                            StartupValueName,
+                            MessageBoxButtons.OK,
+                            MessageBoxIcon.Information)
+            Return Nothing
+        End If
+
+        Return DirectCast(My_Games_ListView.SelectedItems(0).Tag, SavedGame)
+    End Function
+
     Private Sub UpdateAutoBoostSummary()
         ' The Pro check comes first, so without Pro the AutoBoostGames setting is not shown.
         If Not GlobalVariables.GlobalActivatePro Then
@@ -170,8 +269,10 @@ Partial Public Class Form1
     End Sub
 
     Private Sub HideToTray()
-        Me.Hide()
+        ' ShowInTaskbar is changed first: changing it recreates the window, which shows a hidden
+        ' one again.
         Me.ShowInTaskbar = False
+        Me.Hide()
     End Sub
 
     Private Sub ShowMainWindow()
@@ -241,6 +342,15 @@ Partial Public Class Form1
     Private Sub New_Update_Label_Click(ByVal sender As Object, ByVal e As EventArgs) Handles New_Update_Label.Click
         Process.Start("explorer.exe", "https://vendor.example/downloads/computer-game-booster/")
     End Sub
+
+    Private Sub Website_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Website_Button.Click
+        Process.Start("explorer.exe", "https://vendor.example/")
+    End Sub
+
+    Private Sub Buy_Pro_Button_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Buy_Pro_Button.Click
+        Process.Start("explorer.exe", "https://vendor.example/buy/computer-game-booster-pro/")
+    End Sub
+
     Public Sub SetStartWithWindows(ByVal Enabled As Boolean)
         Try
 

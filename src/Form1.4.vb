@@ -1,10 +1,6 @@
 Partial Public Class Form1
     Inherits Form
 
-    Private Sub NotifyIcon1_DoubleClick() Handles NotifyIcon1.DoubleClick
-        Add_Game_Button.PerformClick()
-    End Sub
-
     Private Async Sub Notify_Boost_ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Notify_Boost_ToolStripMenuItem.Click
         If GameBoostIsOn Then
             StopGameBoost(False)
@@ -69,5 +65,43 @@ Partial Public Class Form1
             GameDetectionBusy = False
         End Try
     End Sub
+
+    ''' <summary>
+    ''' The first running process with that name, without ".exe", or Nothing. The caller disposes
+    ''' what comes back.
+    ''' </summary>
+    Private Function FindRunningProcess(ByVal ProcessName As String) As Process
+        If ProcessName = "" Then Return Nothing
+
+        Dim RunningProcesses As Process() = Process.GetProcessesByName(ProcessName)
+        If RunningProcesses.Length = 0 Then Return Nothing
+
+        For Index As Integer = 1 To RunningProcesses.Length - 1
+            RunningProcesses(Index).Dispose()
+        Next
+
+        Return RunningProcesses(0)
+    End Function
+
+    Private Function IsGameStillRunning(ByVal ProcessName As String) As Boolean
+        Using RunningGameProcess As Process = FindRunningProcess(ProcessName)
+            Return RunningGameProcess IsNot Nothing
+        End Using
+    End Function
+
+    ''' <summary>
+    ''' An Id of 0, or one whose process has gone, gives False.
+    ''' </summary>
+    Private Function IsProcessStillRunning(ByVal ProcessId As Integer) As Boolean
+        If ProcessId = 0 Then Return False
+
+        Try
+            Using RunningProcess As Process = Process.GetProcessById(ProcessId)
+                Return Not RunningProcess.HasExited
+            End Using
+        Catch
+            Return False
+        End Try
+    End Function
 
 End Class

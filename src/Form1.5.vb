@@ -90,6 +90,86 @@ Partial Public Class Form1
 
 
     ''' <summary>
+    ''' Shows GlobalActivatePro in every control that names Pro. The activation fields stay usable
+    ''' either way.
+    ''' </summary>
+    Private Sub ApplyLicenceState()
+
+        Licence_Status_Label.Text = If(GlobalActivatePro, "Pro Version", "Free Version")
+        Licence_Status_Label.ForeColor = If(GlobalActivatePro, Color.FromArgb(255, 190, 60), Color.FromArgb(175, 188, 205))
+        Licence_Status_Label.Visible = True
+
+        Boost_Lower_Background_Priority_CheckBox.Enabled = GlobalActivatePro
+        My_Games_Auto_Boost_CheckBox.Enabled = GlobalActivatePro
+
+        Boost_Lower_Priority_Pro_Label.Visible = Not GlobalActivatePro
+        Auto_Boost_Pro_Label.Visible = Not GlobalActivatePro
+        My_Games_Pro_Label.Visible = Not GlobalActivatePro
+
+        ' MemoryCleaner.TrimProcessMemory cleans only the larger half of the apps without Pro.
+        Boost_Clear_RAM_Pro_Label.Text = "Free: the larger half of your apps"
+        Boost_Clear_RAM_Pro_Label.Visible = Not GlobalActivatePro
+
+        Activation_Result_Label.Text = If(GlobalActivatePro, "Computer Game Booster Pro is active.", "Pro is not active on this computer.")
+
+        UpdateAutoBoostSummary()
+
+    End Sub
+
+    Private Sub ApplySettingsToControls()
+
+        Boost_Clear_RAM_CheckBox.Checked = AppSettings.ClearMemory
+        Boost_High_Performance_CheckBox.Checked = AppSettings.UseHighPerformancePowerPlan
+        Boost_Game_Mode_CheckBox.Checked = AppSettings.EnableWindowsGameMode
+        Boost_Lower_Background_Priority_CheckBox.Checked = AppSettings.LowerBackgroundPriorities
+        My_Games_Auto_Boost_CheckBox.Checked = AppSettings.AutoBoostGames
+        My_Games_Restore_CheckBox.Checked = AppSettings.RestoreWhenGameCloses
+        Settings_Show_Notifications_CheckBox.Checked = AppSettings.ShowNotifications
+        Settings_Minimise_To_Tray_CheckBox.Checked = AppSettings.MinimiseToTray
+        Settings_Start_Minimised_CheckBox.Checked = AppSettings.StartMinimised
+
+        ' Start with Windows is not a setting of its own: the box shows whether the Run value that
+        ' SetStartWithWindows writes is there.
+        Using RunKey As RegistryKey = Registry.CurrentUser.OpenSubKey("Software\Microsoft\Windows\CurrentVersion\Run")
+            Settings_Start_With_Windows_CheckBox.Checked = RunKey IsNot Nothing AndAlso RunKey.GetValue(StartupValueName) IsNot Nothing
+        End Using
+
+    End Sub
+
+    Private Sub SaveSettingsFromControls()
+
+        AppSettings.ClearMemory = Boost_Clear_RAM_CheckBox.Checked
+        AppSettings.UseHighPerformancePowerPlan = Boost_High_Performance_CheckBox.Checked
+        AppSettings.EnableWindowsGameMode = Boost_Game_Mode_CheckBox.Checked
+        AppSettings.LowerBackgroundPriorities = Boost_Lower_Background_Priority_CheckBox.Checked
+        AppSettings.AutoBoostGames = My_Games_Auto_Boost_CheckBox.Checked
+        AppSettings.RestoreWhenGameCloses = My_Games_Restore_CheckBox.Checked
+        AppSettings.ShowNotifications = Settings_Show_Notifications_CheckBox.Checked
+        AppSettings.MinimiseToTray = Settings_Minimise_To_Tray_CheckBox.Checked
+        AppSettings.StartMinimised = Settings_Start_Minimised_CheckBox.Checked
+        AppSettings.Save()
+
+    End Sub
+
+    ''' <summary>
+    ''' Nothing is written while Form1_Load puts the saved settings into the boxes.
+    ''' </summary>
+    Private Sub Settings_CheckBox_CheckedChanged(sender As Object, e As EventArgs) Handles Settings_Start_With_Windows_CheckBox.CheckedChanged,
+        Settings_Start_Minimised_CheckBox.CheckedChanged, Settings_Minimise_To_Tray_CheckBox.CheckedChanged,
+        Settings_Show_Notifications_CheckBox.CheckedChanged, My_Games_Auto_Boost_CheckBox.CheckedChanged, My_Games_Restore_CheckBox.CheckedChanged
+
+        If AppIsLoading Then Exit Sub
+
+        If sender Is Settings_Start_With_Windows_CheckBox Then
+            SetStartWithWindows(Settings_Start_With_Windows_CheckBox.Checked)
+        End If
+
+        SaveSettingsFromControls()
+        UpdateAutoBoostSummary()
+
+    End Sub
+
+    ''' <summary>
     ''' AppIsLoading stays True across the awaited licence check below and is cleared only after the
     ''' licence state is applied.
     ''' </summary>
@@ -135,9 +215,10 @@ Partial Public Class Form1
         Current_Power_Plan_Label.Text = "Power plan: " & GetActivePowerPlanName()
 
         ' The form hides to the tray only when both conditions hold; a manual launch always shows
-        ' it.
+        ' it. A form hidden during Load is shown again once Load returns, so the hide is posted to
+        ' run after that.
         If StartedWithWindows() AndAlso AppSettings.StartMinimised = True Then
-            HideToTray()
+            BeginInvoke(New MethodInvoker(AddressOf HideToTray))
         End If
 
         CheckForUpdate()

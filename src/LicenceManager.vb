@@ -13,6 +13,8 @@ Public Class LicenceCheckResult
 End Class
 
 Public Module LicenceManager
+    Private Const LicenceMismatchMessage As String = "The licence did not match this product."
+
     ''' <summary>
     ''' Activation tries these in order and saves the first one the server accepts. Later start-up
     ''' checks re-check only that saved product.
@@ -81,8 +83,10 @@ Public Module LicenceManager
     End Function
 
     Public Async Function ActivateLicenceAsync(ByVal CustomerEmail As String, ByVal ProductKey As String) As Task(Of LicenceCheckResult)
+        Dim oResult As LicenceCheckResult = Nothing
+
         For Each strProductName As String In ValidProducts
-            Dim oResult As LicenceCheckResult = Await CheckOneProductAsync(CustomerEmail, ProductKey, strProductName)
+            oResult = Await CheckOneProductAsync(CustomerEmail, ProductKey, strProductName)
 
             If oResult.Success Then
                 SaveLicence(CustomerEmail, ProductKey, strProductName)
@@ -90,8 +94,12 @@ Public Module LicenceManager
             End If
         Next
 
-        ' This is reached only when no product matched. Per-product messages, such as a timeout,
-        ' are not passed on.
+        ' This is reached only when no product matched. A server that could not be asked, or that
+        ' timed out, is reported as such; one that answered gets the message below.
+        If oResult.Message <> LicenceMismatchMessage Then
+            Return oResult
+        End If
+
         Return New LicenceCheckResult With {
             .Success = False,
             .Message = "The email address or product key could not be verified."
@@ -145,7 +153,7 @@ Public Module LicenceManager
         End Try
 
         ' This is reached for a non-success status or for a body with neither flag.
-        oResult.Message = "The licence did not match this product."
+        oResult.Message = LicenceMismatchMessage
         Return oResult
     End Function
 
