@@ -1,8 +1,9 @@
 Imports System.Reflection
 Imports Microsoft.Win32
 
-' Form1 and the modules share state and one display, so the tests run one at a time.
-<Assembly: CollectionBehavior(DisableTestParallelization:=True)>
+' Form1 and the modules share state and one display, so the tests run one at a time, all on one
+' thread.
+<Assembly: CollectionBehavior(DisableTestParallelization:=True, MaxParallelThreads:=1)>
 
 ''' <summary>
 ''' Each test starts from no settings, no licence, no registry values, the Balanced power plan and
@@ -50,6 +51,11 @@ Public MustInherit Class ProgramTest
         Next
 
         GameBoosterManager.StopGameBoost()
+
+        ' Mono's finalizers free the closed forms' fonts and regions through libgdiplus, which is
+        ' not safe beside painting on this thread: they are run here, while nothing paints.
+        GC.Collect()
+        GC.WaitForPendingFinalizers()
 
         For Each StartedProcess As Process In StartedProcesses
             If Not StartedProcess.HasExited Then StartedProcess.Kill()
