@@ -175,6 +175,10 @@ Partial Public Class Form1
     ''' </summary>
     Private Async Sub Form1_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
+        ' Mono raises Load again each time the window is recreated, as changing ShowInTaskbar does,
+        ' so this runs once: a second run would list the saved games again and hide a shown window.
+        RemoveHandler MyBase.Load, AddressOf Form1_Load
+
         AppIsLoading = True
 
         SetupAppearance()

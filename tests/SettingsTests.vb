@@ -53,6 +53,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub MinimiseHidesToTheTrayWhenSetDragMovesAndCloseUndoesTheBoost()
+        WriteSettings("game=" & GamePath("Game1"))
         Dim Window As Form1 = OpenForm()
 
         ' Without a window manager under Xvfb a minimised window still reads Normal, so this only
@@ -65,6 +66,8 @@ Public Class SettingsTests
         Assert.False(Window.Visible)
         Window.Notify_Show_ToolStripMenuItem.PerformClick()
         Assert.True(Window.Visible)
+        ' Hiding and showing recreate the window, and Mono raises Load again for each new one.
+        Assert.Single(Window.My_Games_ListView.Items)
 
         Dim StartLocation As Point = Window.Location
         Raise(Window.Top_Bar_Panel, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 10, 10, 0))
@@ -78,6 +81,7 @@ Public Class SettingsTests
         Assert.True(PumpUntil(Function() Window.IsDisposed))
         Assert.Null(GameModeValue())
         Assert.Contains("minimise-to-tray=True", SavedSettings())
+        Assert.Single(SavedSettings(), Function(Line) Line.StartsWith("game="))
     End Sub
 
     <Fact>
