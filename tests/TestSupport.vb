@@ -21,6 +21,9 @@ Public MustInherit Class ProgramTest
     Private ReadOnly StartedProcesses As New List(Of Process)
 
     Shared Sub New()
+        ' Mono's file dialog opens on the last folder that this file names, which may be an earlier
+        ' run's deleted checkout; without it, each run's dialog starts as a first run's does.
+        File.Delete(Path.Combine(TestFolder, ".mono", "mwf_config"))
         Directory.CreateDirectory(TestBinFolder)
         Dim FakeExplorer As String = Path.Combine(TestBinFolder, "explorer.exe")
         File.WriteAllText(FakeExplorer, "#!/bin/sh" & vbLf & "echo ""$*"" >> """ & ExplorerLog & """" & vbLf)
