@@ -18,12 +18,16 @@ Public Module GameModeManager
         Try
             Using oKey As RegistryKey = Registry.CurrentUser.CreateSubKey(GameModeRegistryPath)
                 Dim oExistingValue As Object = oKey.GetValue(GameModeRegistryValue, Nothing) 'Save the existing game mode setting.
-                ' A missing value is recorded separately from its number, so restoring deletes the
-                ' value instead of writing 0.
-                OriginalValueExisted = oExistingValue IsNot Nothing
+                ' While an earlier change is still unrestored, the setting saved before it stays the
+                ' original.
+                If Not GameModeChanged Then
+                    ' A missing value is recorded separately from its number, so restoring deletes
+                    ' the value instead of writing 0.
+                    OriginalValueExisted = oExistingValue IsNot Nothing
 
-                If OriginalValueExisted Then
-                    OriginalGameModeValue = Convert.ToInt32(oExistingValue)
+                    If OriginalValueExisted Then
+                        OriginalGameModeValue = Convert.ToInt32(oExistingValue)
+                    End If
                 End If
 
                 oKey.SetValue(GameModeRegistryValue, 1, RegistryValueKind.DWord) 'Allow Windows Gaming mode.

@@ -9,6 +9,9 @@ Public Module PowerPlanManager
     ' High performance power plan management via powercfg.exe
     Public Function EnableHighPerformancePowerPlan() As Boolean
 
+        ' While an earlier switch is still unrestored, the plan saved before it stays the original.
+        If PowerPlanChanged = True Then Return RunPowerCfg("/setactive SCHEME_MIN")
+
         ' Capture the current plan before switching so it can be restored; without a GUID nothing
         ' is switched.
         OriginalPowerPlanGuid = GetActivePowerPlanGuid()

@@ -77,28 +77,51 @@ Public Class BoostTests
         Assert.Equal("System ready", Window.Boost_Status_Label.Text)
         Assert.Equal("Start Game Boost", Window.Notify_Boost_ToolStripMenuItem.Text)
 
+        ' The double-click only shows the window: were it to press + ADD GAME too, the dialog would
+        ' add this game.
+        Window.My_Games_Button.PerformClick()
         Window.Hide()
-        Raise(Window.NotifyIcon1, "OnDoubleClick", EventArgs.Empty)
+        ChooseFile(Window.Add_Game_OpenFileDialog, GamePath("Game1"), Sub() Raise(Window.NotifyIcon1, "OnDoubleClick", EventArgs.Empty))
         Assert.True(Window.Visible)
+        Assert.Empty(Window.My_Games_ListView.Items)
 
         Window.Notify_Exit_ToolStripMenuItem.PerformClick()
         Assert.True(PumpUntil(Function() Window.IsDisposed))
     End Sub
 
-    <Fact>
-    Public Sub AnOptionThatFailsIsNotCounted()
-        ' Without powercfg.exe on PATH the power plan cannot be switched.
+    ''' <summary>
+    ''' Runs the action without powercfg.exe on PATH, where the power plan cannot be switched.
+    ''' </summary>
+    Private Shared Sub WithoutPowerCfg(Action As Action)
         Dim FullPath As String = Environment.GetEnvironmentVariable("PATH")
         Environment.SetEnvironmentVariable("PATH", String.Join(":", FullPath.Split(":"c).Where(Function(Folder) Not File.Exists(Path.Combine(Folder, "powercfg.exe")))))
 
         Try
-            Dim Result As GameBoostResult = Finish(GameBoosterManager.StartGameBoostAsync(New BoosterSettings With {.LowerBackgroundPriorities = True}, True))
-
-            Assert.True(Result.Success)
-            Assert.Equal(3, Result.ActionsApplied)
+            Action()
         Finally
             Environment.SetEnvironmentVariable("PATH", FullPath)
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub AnOptionThatFailsIsNotCounted()
+        Dim Result As GameBoostResult = Nothing
+        WithoutPowerCfg(Sub() Result = Finish(GameBoosterManager.StartGameBoostAsync(New BoosterSettings With {.LowerBackgroundPriorities = True}, True)))
+
+        Assert.True(Result.Success)
+        Assert.Equal(3, Result.ActionsApplied)
+    End Sub
+
+    <Fact>
+    Public Sub APowerPlanThatFailedToRestoreIsRestoredWhenTheNextBoostStops()
+        Dim OnlyPowerPlan As New BoosterSettings With {.ClearMemory = False, .EnableWindowsGameMode = False}
+
+        Finish(GameBoosterManager.StartGameBoostAsync(OnlyPowerPlan, True))
+        WithoutPowerCfg(Sub() GameBoosterManager.StopGameBoost())
+        Finish(GameBoosterManager.StartGameBoostAsync(OnlyPowerPlan, True))
+        GameBoosterManager.StopGameBoost()
+
+        Assert.Equal("Balanced", PowerPlanManager.GetActivePowerPlanName())
     End Sub
 
     <Fact>

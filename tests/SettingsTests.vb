@@ -75,7 +75,7 @@ Public Class SettingsTests
         Assert.Equal(New Point(StartLocation.X + 50, StartLocation.Y + 20), Window.Location)
 
         Window.Start_Game_Boost_Button.PerformClick()
-        Assert.True(PumpUntil(Function() GameModeValue() IsNot Nothing))
+        Assert.True(PumpUntil(Function() Window.Start_Game_Boost_Button.Text = "STOP GAME BOOST"))
         Window.Close_Button.PerformClick()
 
         Assert.True(PumpUntil(Function() Window.IsDisposed))
