@@ -1,7 +1,6 @@
 Imports System.Drawing.Drawing2D
 
 Partial Public Class Form1
-  Inherits Form
 
   Private Sub SetupDashboardText()
 

@@ -1,5 +1,4 @@
 Partial Class Form1
-    Inherits System.Windows.Forms.Form
 
     Friend WithEvents Top_Bar_Panel As Panel
     Friend WithEvents Settings_Button As Button

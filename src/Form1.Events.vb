@@ -3,9 +3,6 @@ Imports System.Windows.Forms.DataVisualization.Charting
 Imports Microsoft.Win32
 
 Partial Public Class Form1
-    Inherits System.Windows.Forms.Form
-
-    'Required by the Windows Form Designer
 
     Private Sub CheckForUpdate()
         Try
@@ -29,7 +26,7 @@ Partial Public Class Form1
                     If Version.TryParse(ParsedLine, NewVersion) Then
                         If NewVersion.CompareTo(CurrentVersion) > 0 Then
                             New_Update_Label.Text = "New Update Available"
-                            New_Update_Label.ForeColor = Color.FromArgb(CType(CType(80, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(120, Byte), Integer))
+                            New_Update_Label.ForeColor = Color.FromArgb(80, 235, 120)
                             New_Update_Label.Visible = True
                         Else
                             New_Update_Label.Text = "No New Updates"
@@ -38,7 +35,7 @@ Partial Public Class Form1
                         End If
                     Else
                         New_Update_Label.Text = "Unable to check for updates"
-                        New_Update_Label.ForeColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(185, Byte), Integer), CType(CType(60, Byte), Integer))
+                        New_Update_Label.ForeColor = Color.FromArgb(255, 185, 60)
                         New_Update_Label.Visible = True
                     End If
 
@@ -49,7 +46,7 @@ Partial Public Class Form1
         Catch ex As Exception
             ' Network, download and other failures show the same text as an unparseable version.
             New_Update_Label.Text = "Unable to check for updates"
-            New_Update_Label.ForeColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(185, Byte), Integer), CType(CType(60, Byte), Integer))
+            New_Update_Label.ForeColor = Color.FromArgb(255, 185, 60)
             New_Update_Label.Visible = True
         End Try
     End Sub
@@ -77,7 +74,7 @@ Partial Public Class Form1
         GlobalVariables.DetectedGameProcessName = ""
 
         Boost_Status_Label.Text = "System ready"
-        Boost_Status_Label.ForeColor = Color.FromArgb(CType(CType(80, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(120, Byte), Integer))
+        Boost_Status_Label.ForeColor = Color.FromArgb(80, 235, 120)
         Start_Game_Boost_Button.Text = "START GAME BOOST"
         Notify_Boost_ToolStripMenuItem.Text = "Start Game Boost"
         ' The plan is read back after StopGameBoost, so the label shows whatever plan is active
@@ -225,13 +222,13 @@ Partial Public Class Form1
         ' The Pro check comes first, so without Pro the AutoBoostGames setting is not shown.
         If Not GlobalVariables.GlobalActivatePro Then
             Auto_Boost_Status_Label.Text = "Pro feature"
-            Auto_Boost_Status_Label.ForeColor = Color.FromArgb(CType(CType(255, Byte), Integer), CType(CType(185, Byte), Integer), CType(CType(60, Byte), Integer))
+            Auto_Boost_Status_Label.ForeColor = Color.FromArgb(255, 185, 60)
         ElseIf AppSettings.AutoBoostGames Then
             Auto_Boost_Status_Label.Text = "Automatic boosting is ON"
-            Auto_Boost_Status_Label.ForeColor = Color.FromArgb(CType(CType(80, Byte), Integer), CType(CType(235, Byte), Integer), CType(CType(120, Byte), Integer))
+            Auto_Boost_Status_Label.ForeColor = Color.FromArgb(80, 235, 120)
         Else
             Auto_Boost_Status_Label.Text = "Automatic boosting is OFF"
-            Auto_Boost_Status_Label.ForeColor = Color.FromArgb(CType(CType(180, Byte), Integer), CType(CType(190, Byte), Integer), CType(CType(205, Byte), Integer))
+            Auto_Boost_Status_Label.ForeColor = Color.FromArgb(180, 190, 205)
         End If
 
         Auto_Boost_Games_Label.Text = AppSettings.Games.Count.ToString() & " game(s) added"

@@ -1,5 +1,4 @@
 Partial Public Class Form1
-    Inherits Form
 
     Private Async Sub Notify_Boost_ToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Notify_Boost_ToolStripMenuItem.Click
         If GameBoostIsOn Then

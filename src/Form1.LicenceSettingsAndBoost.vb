@@ -1,10 +1,5 @@
-Imports System.Drawing.Text
-Imports System.Net.Http
-Imports System.Runtime.InteropServices
-Imports System.Windows.Forms.DataVisualization.Charting
 Imports Microsoft.Win32
 Partial Public Class Form1
-    Inherits Form
 
     ''' <summary>
     ''' Inputs are checked in order (email present, email shape, key length) and the first failure
